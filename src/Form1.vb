@@ -32,7 +32,7 @@ Public Class Form1
             Connection_type = "ole"
         End If
 
-        If Mid(lbl_database.Text, Len(lbl_database.Text) - 2, 3) = ".db" Then
+        If LCase(Mid(lbl_database.Text, Len(lbl_database.Text) - 2, 3)) = ".db" Then
 
             ConnectionString = "Data Source=" & lbl_database.Text
             Connection_type = "SQLite"
@@ -42,57 +42,65 @@ Public Class Form1
 
         ''''User SQLite
 
-        If Connection_type = "ole" Then
+        Try
+            If Connection_type = "ole" Then
 
 
-            Dim dbConn As OleDbConnection
-            Dim dt As DataTable
-            Dim restrictions(3) As String
+                Dim dbConn As OleDbConnection
+                Dim dt As DataTable
+                Dim restrictions(3) As String
 
 
-            dbConn = New OleDbConnection(ConnectionString)
-            dbConn.Open()
+                dbConn = New OleDbConnection(ConnectionString)
+                Using dbConn
+                    dbConn.Open()
 
-            ' Only Get Tables
-            restrictions(0) = Nothing
-            restrictions(1) = Nothing
-            restrictions(2) = Nothing
-            ' Index 3 is the table type, so views and system tables are left out of the list.
-            restrictions(3) = "TABLE" ' use VIEW for Views.
+                    ' Only Get Tables
+                    restrictions(0) = Nothing
+                    restrictions(1) = Nothing
+                    restrictions(2) = Nothing
+                    ' Index 3 is the table type, so views and system tables are left out of the list.
+                    restrictions(3) = "TABLE" ' use VIEW for Views.
 
-            dt = dbConn.GetSchema("Tables", restrictions)
-
-
-            dbConn.Close()
-
-            GridView_results.DataSource = dt
+                    dt = dbConn.GetSchema("Tables", restrictions)
 
 
-        Else
+                    dbConn.Close()
+                End Using
+
+                GridView_results.DataSource = dt
 
 
-            Dim dbconn As SQLiteConnection
-            Dim dt As DataTable
-            Dim restrictions(3) As String
+            Else
 
 
-            dbconn = New SQLiteConnection(ConnectionString)
-            dbconn.Open()
-
-            ' Only Get Tables
-            restrictions(0) = Nothing
-            restrictions(1) = Nothing
-            restrictions(2) = Nothing
-            restrictions(3) = "TABLE" ' use VIEW for Views.
-
-            dt = dbconn.GetSchema("Tables", restrictions)
+                Dim dbconn As SQLiteConnection
+                Dim dt As DataTable
+                Dim restrictions(3) As String
 
 
-            dbconn.Close()
+                dbconn = New SQLiteConnection(ConnectionString)
+                Using dbconn
+                    dbconn.Open()
 
-            GridView_results.DataSource = dt
+                    ' Only Get Tables
+                    restrictions(0) = Nothing
+                    restrictions(1) = Nothing
+                    restrictions(2) = Nothing
+                    restrictions(3) = "TABLE" ' use VIEW for Views.
 
-        End If
+                    dt = dbconn.GetSchema("Tables", restrictions)
+
+
+                    dbconn.Close()
+                End Using
+
+                GridView_results.DataSource = dt
+
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
 
     End Sub
 
@@ -107,7 +115,7 @@ Public Class Form1
             Connection_type = "ole"
         End If
 
-        If Mid(lbl_database.Text, Len(lbl_database.Text) - 2, 3) = ".db" Then
+        If LCase(Mid(lbl_database.Text, Len(lbl_database.Text) - 2, 3)) = ".db" Then
 
             ConnectionString = "Data Source=" & lbl_database.Text
             Connection_type = "SQLite"
@@ -120,11 +128,12 @@ Public Class Form1
 
             Try
 
-                Dim dbConn As OleDbConnection = New OleDbConnection(ConnectionString)
-                Dim cmd As New OleDbCommand(SQL, dbConn)
-                cmd.Connection.Open()
-                cmd.ExecuteNonQuery()
-                cmd.Connection.Close()
+                Using dbConn As OleDbConnection = New OleDbConnection(ConnectionString)
+                    Dim cmd As New OleDbCommand(SQL, dbConn)
+                    cmd.Connection.Open()
+                    cmd.ExecuteNonQuery()
+                    cmd.Connection.Close()
+                End Using
                 ' The grid is cleared after a change so it does not show rows from before the
                 ' statement ran.
                 GridView_results.DataSource = Nothing
@@ -138,11 +147,12 @@ Public Class Form1
 
             Try
 
-                Dim dbConn As SQLiteConnection = New SQLiteConnection(ConnectionString)
-                Dim cmd As New SQLiteCommand(SQL, dbConn)
-                cmd.Connection.Open()
-                cmd.ExecuteNonQuery()
-                cmd.Connection.Close()
+                Using dbConn As SQLiteConnection = New SQLiteConnection(ConnectionString)
+                    Dim cmd As New SQLiteCommand(SQL, dbConn)
+                    cmd.Connection.Open()
+                    cmd.ExecuteNonQuery()
+                    cmd.Connection.Close()
+                End Using
                 GridView_results.DataSource = Nothing
             Catch ex As Exception
                 MsgBox(ex.Message)
@@ -180,7 +190,7 @@ Public Class Form1
             Connection_type = "ole"
         End If
 
-        If Mid(lbl_database.Text, Len(lbl_database.Text) - 2, 3) = ".db" Then
+        If LCase(Mid(lbl_database.Text, Len(lbl_database.Text) - 2, 3)) = ".db" Then
 
             ConnectionString = "Data Source=" & lbl_database.Text
             Connection_type = "SQLite"

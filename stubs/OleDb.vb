@@ -5,6 +5,7 @@
 Namespace Global.System.Data.OleDb
 
     Public Class OleDbConnection
+        Implements IDisposable
         Friend ReadOnly Inner As SQLite.SQLiteConnection
 
         Public Sub New(ByVal connectionString As String)
@@ -17,6 +18,10 @@ Namespace Global.System.Data.OleDb
 
         Public Sub Close()
             Inner.Close()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Inner.Dispose()
         End Sub
 
         Public Function GetSchema(ByVal collectionName As String, ByVal restrictionValues As String()) As DataTable

@@ -72,6 +72,12 @@ Public Class FormTests
             form.btn_tables.PerformClick()
             Assert.Equal({"items"}, Column(form, "TABLE_NAME"))
         End Using
+        ' A file that is not a database shows a message box.
+        Dim path As String = MakeDatabase("notes.db")
+        IO.File.WriteAllText(path, "Only text, no tables.")
+        Using form As Form1 = OpenForm(path)
+            Assert.True(ClickClosingBox(form, form.btn_tables))
+        End Using
     End Sub
 
     <Fact>
