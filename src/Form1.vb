@@ -121,8 +121,7 @@ Public Class Form1
             Connection_type = "SQLite"
         End If
 
-        Dim SQL As String = ""
-        SQL = txt_sql.Text
+        Dim SQL As String = txt_sql.Text
 
         If Connection_type = "ole" Then
 
